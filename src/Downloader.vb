@@ -5,6 +5,7 @@ Public Class Downloader
 
     Private sFolderPenyimpan As String = Nothing
     Private sAntrian As Queue(Of String)
+    Private sFileTujuan As String = Nothing
     Private WithEvents wcUnduh As New WebClient
 
     Public Sub setFolderPenyimpan(ByVal pFolder As String)
@@ -31,16 +32,19 @@ Public Class Downloader
         End If
         Dim sURL As String = Trim(sAntrian.Dequeue())
         ProgressBar1.Value = 0
-        wcUnduh.DownloadFileAsync(New Uri(sURL), sFolderPenyimpan & "\" & Mid(sURL, InStrRev(sURL, "/") + 1))
+        sFileTujuan = sFolderPenyimpan & "\" & Mid(sURL, InStrRev(sURL, "/") + 1)
+        wcUnduh.DownloadFileAsync(New Uri(sURL), sFileTujuan)
     End Sub
 
     Private Sub wcUnduh_DownloadProgressChanged(ByVal sender As Object, ByVal e As DownloadProgressChangedEventArgs) Handles wcUnduh.DownloadProgressChanged
         ProgressBar1.Value = e.ProgressPercentage
     End Sub
 
-    ' A failed download leaves its error in place of the message, and the queue stops there.
+    ' A failed download shows its error in place of the message and the queue stops there; the
+    ' partial file goes, so that the next opening downloads it again.
     Private Sub wcUnduh_DownloadFileCompleted(ByVal sender As Object, ByVal e As AsyncCompletedEventArgs) Handles wcUnduh.DownloadFileCompleted
         If e.Error IsNot Nothing Then
+            IO.File.Delete(sFileTujuan)
             lblPesan.Text = "Download gagal: " & e.Error.Message
         Else
             ProgressBar1.Value = 100

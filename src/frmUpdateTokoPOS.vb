@@ -101,7 +101,7 @@ Public Class frmUpdateTokoPOS
             ' The cheap name check runs first so MainModule, which reads another process's module
             ' info, is only touched for a few processes.
             If Proses.ProcessName.StartsWith("Toko") Then
-                If Proses.MainModule.FileVersionInfo.ProductName.StartsWith("TokoPOS") Then
+                If Proses.MainModule.FileVersionInfo.ProductName?.StartsWith("TokoPOS") Then
                     mTokoPOSJalan = True
                     Exit For
                 End If
