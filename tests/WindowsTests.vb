@@ -24,10 +24,18 @@ Public Class WindowsTests
 
     <Fact>
     Sub UpdateTokoPOS_dengan_Yes_menyalin_build_b()
-        Dim f As frmUpdateTokoPOS = KlikBuild("label_b1", DialogResult.Yes, DialogResult.OK)
-        Assert.Equal("baru b", Baca("TokoPOS.exe"))
-        Assert.Equal("dapur b", Baca("Dapur.exe"))
-        Assert.Equal(DialogResult.Yes, f.DialogResult)
+        ' A process named Toko... with no product name runs beside it, as the helper itself does.
+        IO.File.Copy("/bin/sleep", App_Path() & "TokoTidur", True)
+        Using helper As Process = Process.Start(App_Path() & "TokoTidur", "30")
+            Try
+                Dim f As frmUpdateTokoPOS = KlikBuild("label_b1", DialogResult.Yes, DialogResult.OK)
+                Assert.Equal("baru b", Baca("TokoPOS.exe"))
+                Assert.Equal("dapur b", Baca("Dapur.exe"))
+                Assert.Equal(DialogResult.Yes, f.DialogResult)
+            Finally
+                helper.Kill()
+            End Try
+        End Using
     End Sub
 
     <Fact>
