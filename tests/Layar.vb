@@ -37,20 +37,25 @@ Module Layar
         Return dijawab
     End Function
 
+    ''' <summary>A path under App_Path(), given as the program writes it.</summary>
+    Function Lokasi(ByVal pFile As String) As String
+        Return IO.Path.Combine(TokoProHelper.App_Path(), pFile.Replace("\", "/"))
+    End Function
+
     ''' <summary>Writes a file under App_Path(), making its folders.</summary>
     Sub Tulis(ByVal pFile As String, Optional ByVal pIsi As String = "")
-        Dim sPath As String = IO.Path.Combine(TokoProHelper.App_Path(), pFile.Replace("\", "/"))
+        Dim sPath As String = Lokasi(pFile)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(sPath))
         IO.File.WriteAllText(sPath, pIsi)
     End Sub
 
     Function Baca(ByVal pFile As String) As String
-        Dim sPath As String = IO.Path.Combine(TokoProHelper.App_Path(), pFile.Replace("\", "/"))
+        Dim sPath As String = Lokasi(pFile)
         Return If(IO.File.Exists(sPath), IO.File.ReadAllText(sPath), Nothing)
     End Function
 
     Sub Hapus(ByVal pFolder As String)
-        Dim sPath As String = IO.Path.Combine(TokoProHelper.App_Path(), pFolder.Replace("\", "/"))
+        Dim sPath As String = Lokasi(pFolder)
         If IO.Directory.Exists(sPath) Then IO.Directory.Delete(sPath, True)
     End Sub
 

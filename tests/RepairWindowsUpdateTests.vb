@@ -7,10 +7,10 @@ Public Class RepairWindowsUpdateTests
     Sub Mengunduh_lalu_empat_tahap_menjalankan_installernya()
         ' The stand-in server serves the installer stand-in under both names, on the port that
         ' http_proxy names, so the form's own URLs reach it.
-        Dim sServer As String = IO.Path.Combine(App_Path(), "server")
+        Dim sServer As String = Lokasi("server")
         IO.Directory.CreateDirectory(sServer)
         For Each sNama In {"mysql-connector-net-6.4.3.msi", "SETUP TokoProRepair.exe"}
-            IO.File.Copy(IO.Path.Combine(App_Path(), "Installer.exe"), IO.Path.Combine(sServer, sNama), True)
+            IO.File.Copy(Lokasi("Installer.exe"), IO.Path.Combine(sServer, sNama), True)
         Next
         Dim server As Net.Sockets.TcpListener = FileServer.Mulai(sServer, New Uri(Environment.GetEnvironmentVariable("http_proxy")).Port)
         Hapus("TokoProHelper\SETUP")
