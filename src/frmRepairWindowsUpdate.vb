@@ -32,12 +32,12 @@ Public Class frmRepairWindowsUpdate
             End If
 
             Downloader1.setPesan("Mendownload mysql-connector-net...")
-            Downloader1.txtFilesToDownload.Text = "http://files.example/TokoProHelper/BARUAN/mysql-connector-net-6.4.3.msi"
+            Downloader1.txtFilesToDownload.Text = "https://files.example/TokoProHelper/BARUAN/mysql-connector-net-6.4.3.msi"
             Downloader1.doStart()
         Else
             If bDownloadRepair = True Then
                 Downloader1.setPesan("Mendownload TokoProRepair...")
-                Downloader1.txtFilesToDownload.Text = "http://files.example/TokoProHelper/BARUAN/SETUP TokoProRepair.exe"
+                Downloader1.txtFilesToDownload.Text = "https://files.example/TokoProHelper/BARUAN/SETUP TokoProRepair.exe"
                 Downloader1.doStart()
             Else
                 tampilTahap(1)
@@ -49,7 +49,7 @@ Public Class frmRepairWindowsUpdate
     Private Sub Downloader1_Completed(sender As Object, e As EventArgs) Handles Downloader1.Completed
         If bLangsungLanjutDownload Then
             Downloader1.setPesan("Mendownload TokoProRepair...")
-            Downloader1.txtFilesToDownload.Text = "http://files.example/TokoProHelper/BARUAN/SETUP TokoProRepair.exe"
+            Downloader1.txtFilesToDownload.Text = "https://files.example/TokoProHelper/BARUAN/SETUP TokoProRepair.exe"
             Downloader1.doStart()
             bLangsungLanjutDownload = False
         Else

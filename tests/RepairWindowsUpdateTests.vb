@@ -6,7 +6,8 @@ Public Class RepairWindowsUpdateTests
     <Fact>
     Sub Mengunduh_lalu_empat_tahap_menjalankan_installernya()
         ' The stand-in server serves the installer stand-in under both names, on the port that
-        ' http_proxy names, so the form's own URLs reach it.
+        ' http_proxy names, so the form's own URLs reach it; like files.example it answers https
+        ' alone, so a plain http URL fails here.
         Dim sServer As String = Lokasi("server")
         IO.Directory.CreateDirectory(sServer)
         For Each sNama In {"mysql-connector-net-6.4.3.msi", "SETUP TokoProRepair.exe"}

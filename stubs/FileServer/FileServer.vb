@@ -1,11 +1,15 @@
-' Stand-in for the file server at http://files.example/TokoProHelper/BARUAN/ that
+' Stand-in for the file server at https://files.example/TokoProHelper/BARUAN/ that
 ' frmRepairWindowsUpdate downloads from. WebClient reaches it as its proxy (http_proxy pointing at
-' 127.0.0.1 and the port): a GET is answered with the file named by the URL's last part from the
-' folder it is given, and 404 for a name that the folder lacks.
+' 127.0.0.1 and the port): a CONNECT opens a TLS tunnel under files.example.pfx from beside this
+' assembly (made and trusted by sertifikat.sh), and the GET inside it is answered with the file
+' named by the URL's last part from the folder it is given, and 404 for a name that the folder
+' lacks. Like the real server it serves no plain http: such a request is closed unanswered.
 ' Usage: mono FileServer.exe <folder> <port>
 Imports System.IO
 Imports System.Net
+Imports System.Net.Security
 Imports System.Net.Sockets
+Imports System.Security.Cryptography.X509Certificates
 Imports System.Text
 Imports System.Threading
 
@@ -34,8 +38,19 @@ Public Module FileServer
                 Return
             End Try
             Using client
-                Dim stream As NetworkStream = client.GetStream()
-                Dim reader As New StreamReader(stream, Encoding.ASCII)
+                Dim reader As New StreamReader(client.GetStream(), Encoding.ASCII)
+                If Not reader.ReadLine().StartsWith("CONNECT ") Then Continue Do
+                Do While reader.ReadLine() <> ""
+                Loop
+                Dim ok As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 200 Connection established" & vbCrLf & vbCrLf)
+                client.GetStream().Write(ok, 0, ok.Length)
+                Dim stream As New SslStream(client.GetStream())
+                Try
+                    stream.AuthenticateAsServer(New X509Certificate2(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "files.example.pfx"), ""))
+                Catch ex As IOException
+                    Continue Do ' the client refused the certificate
+                End Try
+                reader = New StreamReader(stream, Encoding.ASCII)
                 Dim target As String = reader.ReadLine().Split(" "c)(1)
                 Do While reader.ReadLine() <> ""
                 Loop
