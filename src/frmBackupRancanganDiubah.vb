@@ -12,9 +12,10 @@ Public Class frmBackupRancanganDiubah
             Dim iDOS As Integer = 0
             Dim xCmd As String = Nothing
 
-            ' xcopy with /e takes all subfolders, even empty ones, /r overwrites read-only files
-            ' and /y skips the overwrite prompt, so the copy never stops to ask.
-            xCmd = "xcopy " & Chr(34) & App_Path() & "Rancangan" & Chr(34) & " " & Chr(34) & App_Path() & "TokoProHelper\Rancangan" & Chr(34) & " /r /e /y"
+            ' xcopy with /e takes all subfolders, even empty ones, /r overwrites read-only files,
+            ' /y skips the overwrite prompt and /i takes a missing destination for a folder, so the
+            ' copy never stops to ask.
+            xCmd = "xcopy " & Chr(34) & App_Path() & "Rancangan" & Chr(34) & " " & Chr(34) & App_Path() & "TokoProHelper\Rancangan" & Chr(34) & " /r /e /y /i"
             iDOS = DOSCmd(xCmd, False)
             MsgBox("Semua Rancangan telah dibackup.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, sNamaProg)
             Exit Sub

@@ -28,8 +28,9 @@ Public Class frmTampilanRancangan
             iResult = 0
             sMod = Nothing
             ' Copies the whole default tree over the live one: /e includes subfolders, /y skips
-            ' the overwrite prompt, /r also replaces read-only files.
-            sMod = "xcopy """ & App_Path() & "TokoProHelper\Rancangan"" """ & App_Path() & "Rancangan"" /r /e /y"
+            ' the overwrite prompt, /r also replaces read-only files, /i takes a missing Rancangan
+            ' for a folder.
+            sMod = "xcopy """ & App_Path() & "TokoProHelper\Rancangan"" """ & App_Path() & "Rancangan"" /r /e /y /i"
             iResult = DOSCmd(sMod, False)
 
             MsgBox("Semua Rancangan telah diperbaiki.", MsgBoxStyle.Information, sNamaProg)

@@ -136,11 +136,11 @@ Module regset
 
     Declare Function SetLocaleInfo Lib "kernel32" _
         Alias "SetLocaleInfoA" _
-        (ByVal LOCALE As Long, _
-        ByVal LCType As Long, _
+        (ByVal LOCALE As Integer, _
+        ByVal LCType As Integer, _
         ByVal lpLCData As String) As Boolean
 
-    Declare Function GetSystemDefaultLCID Lib "kernel32" () As Long
+    Declare Function GetSystemDefaultLCID Lib "kernel32" () As Integer
 #End Region
 
 #Region "Functions"
