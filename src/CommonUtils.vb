@@ -345,7 +345,7 @@ Module CommonUtils
     Public Sub Inisialisasi()
     End Sub
 
-    Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByVal ErrInfo As String = "", Optional ByVal bAppend As Boolean = True) As Boolean
+    Function SaveTextToFile(ByVal strData As String, ByVal FullPath As String, Optional ByRef ErrInfo As String = "", Optional ByVal bAppend As Boolean = True) As Boolean
         Dim bAns As Boolean = False
         Try
             Dim objReader As StreamWriter
@@ -391,7 +391,8 @@ Module CommonUtils
         pProc.WaitForExit()
         If pProc.HasExited = False Then pProc.Kill()
 
-        Return pProc.ExitCode
+        DOSCmd = pProc.ExitCode
+        pProc.Dispose()
     End Function
 
     Public Sub CreateShortCut()

@@ -20,6 +20,7 @@ Public Class frmRootMissing
         Dim sKode As String
         Dim sFiles As String()
         Dim i As Integer
+        Dim bDisalin As Boolean = False
 
         sTipe = cmbError.GetColumnValue("Tipe")
         sNama = cmbError.GetColumnValue("Nama")
@@ -53,10 +54,15 @@ Public Class frmRootMissing
             End If
             sPath1 = App_Path() & "TokoProHelper\Rancangan\Transaksi\" & sTipe & "\" & sFiles(i) & ".xml"
             sPath2 = App_Path() & "Rancangan\Transaksi\" & sTipe & "\" & sFiles(i) & ".xml"
-            ' Overwrites the live layout; a file with no default copy is skipped without notice.
-            If File.Exists(sPath1) Then File.Copy(sPath1, sPath2, True)
+            ' Overwrites the live layout; a file with no default copy is skipped, and the user is
+            ' told when none was copied.
+            If File.Exists(sPath1) Then File.Copy(sPath1, sPath2, True) : bDisalin = True
         Next
 
+        If Not bDisalin Then
+            MsgBox("Rancangan default " & sNama & " tidak ditemukan.", MsgBoxStyle.Critical, sNamaProg)
+            Exit Sub
+        End If
         MsgBox("Error ""Root element is missing"" pada " & sNama & " telah diperbaiki.", MsgBoxStyle.Information, sNamaProg)
     End Sub
 

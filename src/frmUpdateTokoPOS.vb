@@ -12,10 +12,13 @@ Public Class frmUpdateTokoPOS
             'Copy file
             'TokoPOS.exe
             If File.Exists(App_Path() & "TokoProHelper\BARUAN\TokoPOS - b\TokoPOS.exe") Then
-                ' The copy overwrites any existing file. A source missing from the bundle is
-                ' skipped.
+                ' The copy overwrites any existing file. A source missing from the bundle stops
+                ' the update with a message.
                 File.Copy(App_Path() & "TokoProHelper\BARUAN\TokoPOS - b\TokoPOS.exe", _
                       App_Path() & "TokoPOS.exe", True)
+            Else
+                MsgBox("TokoPOS.exe untuk build ini tidak ditemukan.", MsgBoxStyle.Critical, sNamaProg)
+                Return
             End If
 
             'Dapur.exe
@@ -40,6 +43,9 @@ Public Class frmUpdateTokoPOS
             If File.Exists(App_Path() & "TokoProHelper\BARUAN\TokoPOS - APT\TokoPOS.exe") Then
                 File.Copy(App_Path() & "TokoProHelper\BARUAN\TokoPOS - APT\TokoPOS.exe", _
                       App_Path() & "TokoPOS.exe", True)
+            Else
+                MsgBox("TokoPOS.exe untuk build ini tidak ditemukan.", MsgBoxStyle.Critical, sNamaProg)
+                Return
             End If
 
             MsgBox("TokoPOS selesai diupdate.", MsgBoxStyle.Information, sNamaProg)
@@ -56,6 +62,9 @@ Public Class frmUpdateTokoPOS
             If File.Exists(App_Path() & "TokoProHelper\BARUAN\TokoPOS - gt\TokoPOS.exe") Then
                 File.Copy(App_Path() & "TokoProHelper\BARUAN\TokoPOS - gt\TokoPOS.exe", _
                       App_Path() & "TokoPOS.exe", True)
+            Else
+                MsgBox("TokoPOS.exe untuk build ini tidak ditemukan.", MsgBoxStyle.Critical, sNamaProg)
+                Return
             End If
 
             MsgBox("TokoPOS selesai diupdate.", MsgBoxStyle.Information, sNamaProg)
@@ -72,6 +81,9 @@ Public Class frmUpdateTokoPOS
             If File.Exists(App_Path() & "TokoProHelper\BARUAN\TokoPOS - pm\TokoPOS.exe") Then
                 File.Copy(App_Path() & "TokoProHelper\BARUAN\TokoPOS - pm\TokoPOS.exe", _
                       App_Path() & "TokoPOS.exe", True)
+            Else
+                MsgBox("TokoPOS.exe untuk build ini tidak ditemukan.", MsgBoxStyle.Critical, sNamaProg)
+                Return
             End If
 
             MsgBox("TokoPOS selesai diupdate.", MsgBoxStyle.Information, sNamaProg)
