@@ -112,12 +112,16 @@ Public Class frmUpdateTokoPOS
         For Each Proses In Diagnostics.Process.GetProcesses
             ' The cheap name check runs first so MainModule, which reads another process's module
             ' info, is only touched for a few processes.
-            If Proses.ProcessName.StartsWith("Toko") Then
-                If Proses.MainModule.FileVersionInfo.ProductName?.StartsWith("TokoPOS") Then
-                    mTokoPOSJalan = True
-                    Exit For
+            Try
+                If Proses.ProcessName.StartsWith("Toko") Then
+                    If Proses.MainModule.FileVersionInfo.ProductName?.StartsWith("TokoPOS") Then
+                        mTokoPOSJalan = True
+                        Exit For
+                    End If
                 End If
-            End If
+            Catch ex As InvalidOperationException
+                ' The process ended after the list was taken.
+            End Try
         Next
         If mTokoPOSJalan Then
             MsgBox("Silakan tutup program TokoPOS terlebih dahulu.", MsgBoxStyle.Critical, sNamaProg)

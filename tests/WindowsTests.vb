@@ -39,6 +39,28 @@ Public Class WindowsTests
     End Sub
 
     <Fact>
+    Sub UpdateTokoPOS_saat_proses_lain_berakhir()
+        ' Short-lived processes end while the helper walks the process list, as others do on a busy machine.
+        Dim selesai As Boolean = False
+        Dim t As New Threading.Thread(Sub()
+                                          Do Until selesai
+                                              Process.Start("/bin/sleep", "0.02").Dispose()
+                                          Loop
+                                      End Sub)
+        t.Start()
+        Try
+            Threading.Thread.Sleep(200)
+            For i = 1 To 5
+                Dim f As frmUpdateTokoPOS = KlikBuild("label_APT", DialogResult.No)
+                f.Close()
+            Next
+        Finally
+            selesai = True
+            t.Join()
+        End Try
+    End Sub
+
+    <Fact>
     Sub UpdateTokoPOS_dengan_No_tidak_mengubah_apa_pun()
         Dim f As frmUpdateTokoPOS = KlikBuild("label_APT", DialogResult.No)
         Assert.Equal("lama", Baca("TokoPOS.exe"))
