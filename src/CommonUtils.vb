@@ -599,7 +599,7 @@ Module CommonUtils
                     ElseIf InStr(sFileRancangan, "_") > 0 Then
                         If Len(sFileRancangan) >= 4 Then
                             If ((Mid(sFileRancangan, 1, 4) = "Daf_") Or (Mid(sFileRancangan, 1, 4) = "Det_") Or (Mid(sFileRancangan, 1, 4) = "Lap_") Or (Mid(sFileRancangan, 1, 4) = "Rem_")) Then
-                            ElseIf Len(sFileRancangan) < 6 Then
+                            ElseIf Len(sFileRancangan) < 7 Then
                                 bAda = True
                             Else
                                 Dim bPermanen As Boolean = (Mid(sFileRancangan, 1, 6) = "Biaya_") Or (Mid(sFileRancangan, 1, 6) = "Valid_") Or (Mid(sFileRancangan, Len(sFileRancangan) - 6) = "_Banded")

@@ -67,7 +67,8 @@ Public Class RancanganTests
     Sub PopulateComboBoxRancangan_melewati_salinan_dan_bagian()
         For Each sFile In {"Laporan\Lap_RataJual3.repx", "Laporan\Lap_Piutang_.repx", "Laporan\Lap_Jual_cn.repx", "Laporan\Lap_Jual_p.repx",
                            "Laporan\Biaya_Kirim.repx", "Laporan\Lap_Jual_Banded.repx", "Laporan\FJ_X.repx", "Laporan\FJxxx.repx",
-                           "Label\Cetak3.repx", "Label\Cetak5.repx", "Lainnya\HISTBRGB.xml", "Lainnya\KARTUSTOK.xml"}
+                           "Label\Cetak3.repx", "Label\Cetak5.repx", "Label\FJ_Old.repx", "Laporan\TB_Old.repx", "Laporan\A_Lama.repx", "Laporan\X_Lama.repx",
+                           "Lainnya\HISTBRGB.xml", "Lainnya\KARTUSTOK.xml"}
             Tulis("TokoProHelper\Rancangan\" & sFile)
         Next
         Dim cmb As New DevExpress.XtraEditors.LookUpEdit
