@@ -22,14 +22,15 @@ Public Module FileServer
 
     ''' <summary>Serves the folder on 127.0.0.1:port from a background thread until Stop.</summary>
     Public Function Mulai(ByVal folder As String, ByVal port As Integer) As TcpListener
+        Dim sertifikat As New X509Certificate2(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "files.example.pfx"), "")
         Dim listener As New TcpListener(IPAddress.Loopback, port)
         listener.Start()
-        Dim t As New Thread(Sub() Layani(listener, folder)) With {.IsBackground = True}
+        Dim t As New Thread(Sub() Layani(listener, folder, sertifikat)) With {.IsBackground = True}
         t.Start()
         Return listener
     End Function
 
-    Private Sub Layani(ByVal listener As TcpListener, ByVal folder As String)
+    Private Sub Layani(ByVal listener As TcpListener, ByVal folder As String, ByVal sertifikat As X509Certificate2)
         Do
             Dim client As TcpClient
             Try
@@ -46,7 +47,7 @@ Public Module FileServer
                 client.GetStream().Write(ok, 0, ok.Length)
                 Dim stream As New SslStream(client.GetStream())
                 Try
-                    stream.AuthenticateAsServer(New X509Certificate2(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "files.example.pfx"), ""))
+                    stream.AuthenticateAsServer(sertifikat)
                 Catch ex As IOException
                     Continue Do ' the client refused the certificate
                 End Try
