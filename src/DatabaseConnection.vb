@@ -68,7 +68,7 @@ Public Class DatabaseConnection
     Public Function ExecuteQuery(ByVal SQL As String) As DataTable
         Using DB_Conn As New MySqlConnection
             Dim DBCmdBuilder As New MySqlCommandBuilder
-            Dim DBAdapater As New MySqlDataAdapter
+            Dim DBAdapter As New MySqlDataAdapter
             Dim DBDataSet As New DataSet
             Dim DBTable As New DataTable
             ' Default Command Timeout=900 lets each command run for up to 900 seconds.
@@ -84,18 +84,18 @@ Public Class DatabaseConnection
                 ' The inner Try keeps query errors apart from the open errors caught by the outer
                 ' one.
                 Try
-                    DBAdapater = New MySqlDataAdapter(SQL, DB_Conn)
-                    DBCmdBuilder = New MySqlCommandBuilder(DBAdapater)
+                    DBAdapter = New MySqlDataAdapter(SQL, DB_Conn)
+                    DBCmdBuilder = New MySqlCommandBuilder(DBAdapter)
                     DBDataSet = New DataSet
-                    DBAdapater.Fill(DBDataSet)
+                    DBAdapter.Fill(DBDataSet)
                     DBTable = DBDataSet.Tables(0)
                     ExecuteQuery = DBTable
-                Catch ex As MySqlException ' (bagian ExecuteQuery)
+                Catch ex As MySqlException
                     XtraMessageBox.Show("Query gagal:" & vbNewLine & """" & ex.Message & """" & vbNewLine & vbNewLine & SQL, "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     SaveTextToFile("[" & cDateDB(Now) & "] " & SQL, App_Path() & "errordb.log", sERRFile, True)
                     Return Nothing
                 End Try
-            Catch ex As MySqlException ' (bagian ExecuteQuery)
+            Catch ex As MySqlException
                 XtraMessageBox.Show("Koneksi Database gagal." & vbNewLine & vbNewLine & """" & ex.Message & """", "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return Nothing
             Finally
@@ -136,7 +136,7 @@ Public Class DatabaseConnection
                     ' it rolls back.
                     DBTrans.Commit()
                     ExecuteNonQuery = i
-                Catch ex As MySqlException ' (bagian ExecuteNonQuery)
+                Catch ex As MySqlException
                     ' A failing rollback, or one where no transaction was begun, is ignored so the
                     ' original error still decides the result.
                     Try
@@ -147,17 +147,17 @@ Public Class DatabaseConnection
                     ' written to the log.
                     If ex.Number = 1451 Then
                         pIsError = True
-                        Return -3
+                        Return ERR_DELETE_FOREIGN
                     ElseIf ex.Number = 1062 Then
                         SaveTextToFile("[" & cDateDB(Now) & "] " & SQL, App_Path() & "errordb.log", sERRFile, True)
-                        Return -2
+                        Return ERR_DUPLICATE_ID
                     End If
                     XtraMessageBox.Show("Query gagal:" & vbNewLine & """" & ex.Message & """", "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     SaveTextToFile("[" & cDateDB(Now) & "] " & SQL, App_Path() & "errordb.log", sERRFile, True)
                     pIsError = True
                     ExecuteNonQuery = -1
                 End Try
-            Catch ex As MySqlException ' (bagian ExecuteNonQuery)
+            Catch ex As MySqlException
                 XtraMessageBox.Show("Koneksi Database gagal." & vbNewLine & vbNewLine & """" & ex.Message & """", "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 pIsError = True
                 ExecuteNonQuery = -1
