@@ -581,8 +581,8 @@ Module CommonUtils
 
                 For Each sFiles As String In My.Computer.FileSystem.GetFiles(sFolderRancangan)
                     bAda = False
-                    Dim foo As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(sFiles)
-                    sFileRancangan = Mid(foo.Name, 1, InStr(foo.Name, ".") - 1)
+                    Dim infoFile As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(sFiles)
+                    sFileRancangan = Mid(infoFile.Name, 1, InStr(infoFile.Name, ".") - 1)
                     If ((Mid(sFileRancangan, Len(sFileRancangan)) = "0") Or _
                         (Mid(sFileRancangan, Len(sFileRancangan)) = "1") Or _
                         (Mid(sFileRancangan, Len(sFileRancangan)) = "2") Or _
