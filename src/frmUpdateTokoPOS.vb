@@ -107,7 +107,7 @@ Public Class frmUpdateTokoPOS
     ''' callers only need to skip the update.
     ''' </summary>
     Private Function CekTokoPOSSedangJalan() As Boolean
-        Dim mTokoPOSJalan As Boolean = False
+        Dim bTokoPOSJalan As Boolean = False
         Dim Proses As Diagnostics.Process
         For Each Proses In Diagnostics.Process.GetProcesses
             ' The cheap name check runs first so MainModule, which reads another process's module
@@ -115,7 +115,7 @@ Public Class frmUpdateTokoPOS
             Try
                 If Proses.ProcessName.StartsWith("Toko") Then
                     If Proses.MainModule.FileVersionInfo.ProductName?.StartsWith("TokoPOS") Then
-                        mTokoPOSJalan = True
+                        bTokoPOSJalan = True
                         Exit For
                     End If
                 End If
@@ -123,7 +123,7 @@ Public Class frmUpdateTokoPOS
                 ' The process ended after the list was taken.
             End Try
         Next
-        If mTokoPOSJalan Then
+        If bTokoPOSJalan Then
             MsgBox("Silakan tutup program TokoPOS terlebih dahulu.", MsgBoxStyle.Critical, sNamaProg)
             Return True
         Else
