@@ -51,7 +51,7 @@ Public Class frmBackupRancanganDiubah
         End If
 
         Dim oFiles() As String = Split(dKodeRancangan, "+")
-        For Each FX As String In oFiles
+        For Each sFile As String In oFiles
             ' The rewritten type no longer matches these tests, so only the first file's pass
             ' changes it.
             If dTipeRancangan = "Lookup" Or dTipeRancangan = "SaldoAwal" Then
@@ -61,8 +61,8 @@ Public Class frmBackupRancanganDiubah
             End If
 
             For Each sExt As String In cExtension
-                FNama = App_Path() & "Rancangan\" & dTipeRancangan & "\" & FX & sExt
-                FTujuan = App_Path() & "TokoProHelper\Rancangan\" & dTipeRancangan & "\" & FX & sExt
+                FNama = App_Path() & "Rancangan\" & dTipeRancangan & "\" & sFile & sExt
+                FTujuan = App_Path() & "TokoProHelper\Rancangan\" & dTipeRancangan & "\" & sFile & sExt
                 ' Extensions with no file are skipped; existing backups are overwritten.
                 If IO.File.Exists(FNama) Then
                     Debug.Print(FNama)
@@ -70,7 +70,7 @@ Public Class frmBackupRancanganDiubah
                 End If
 
                 ' The same source is copied again into the Custom folder.
-                FTujuan = App_Path() & "TokoProHelper\Custom\" & dTipeRancangan & "\" & FX & sExt
+                FTujuan = App_Path() & "TokoProHelper\Custom\" & dTipeRancangan & "\" & sFile & sExt
                 If IO.File.Exists(FNama) Then
                     IO.File.Copy(FNama, FTujuan, True)
                 End If
